@@ -87,9 +87,10 @@ Public Class 右键菜单
         Dim mm As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot
         mm = mm.CreateSubKey("*\shell\" & caidan)
         mm.SetValue("", caidan)
+        mm.Close()
         mm = Microsoft.Win32.Registry.ClassesRoot
         mm = mm.CreateSubKey("*\shell\" & caidan & "\command")
-        mm.SetValue("", "cmd.exe /c start " & mingling)
+        mm.SetValue("", "cmd.exe /c start """" " & mingling)
         mm.Close()
     End Sub
 
@@ -99,9 +100,10 @@ Public Class 右键菜单
         Dim mm As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot
         mm = mm.CreateSubKey("Directory\shell\" & caidan)
         mm.SetValue("", caidan)
+        mm.Close()
         mm = Microsoft.Win32.Registry.ClassesRoot
         mm = mm.CreateSubKey("Directory\shell\" & caidan & "\command")
-        mm.SetValue("", "cmd.exe /c start " & mingling)
+        mm.SetValue("", "cmd.exe /c start """" " & mingling)
         mm.Close()
     End Sub
 
@@ -115,9 +117,10 @@ Public Class 右键菜单
         If OS >= 6 Then
             mm = mm.CreateSubKey("Directory\Background\shell\" & caidan)
             mm.SetValue("", caidan)
+            mm.Close()
             mm = Microsoft.Win32.Registry.ClassesRoot
             mm = mm.CreateSubKey("Directory\Background\shell\" & caidan & "\command")
-            mm.SetValue("", "cmd.exe /c start " & mingling)
+            mm.SetValue("", "cmd.exe /c start """" " & mingling)
             mm.Close()
         Else
             mm = mm.CreateSubKey("CLSID\{00000000-0000-0000-0000-000000000002}\Instance\InitPropertyBag")
@@ -137,6 +140,7 @@ Public Class 右键菜单
         nn = mm.OpenSubKey(caidan)
         If IsNothing(nn) Then
         Else
+            nn.Close()
             mm.DeleteSubKeyTree(caidan)
         End If
         mm.Close()
@@ -149,6 +153,7 @@ Public Class 右键菜单
         nn = mm.OpenSubKey(caidan)
         If IsNothing(nn) Then
         Else
+            nn.Close()
             mm.DeleteSubKeyTree(caidan)
         End If
         mm.Close()
@@ -164,6 +169,7 @@ Public Class 右键菜单
             nn = mm.OpenSubKey(caidan)
             If IsNothing(nn) Then
             Else
+                nn.Close()
                 mm.DeleteSubKeyTree(caidan)
             End If
             mm.Close()
@@ -172,6 +178,7 @@ Public Class 右键菜单
             nn = mm.OpenSubKey("InitPropertyBag")
             If IsNothing(nn) Then
             Else
+                nn.Close()
                 mm.DeleteSubKeyTree("InitPropertyBag")
             End If
             mm.Close()
@@ -183,6 +190,7 @@ Public Class 右键菜单
         Dim mm As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot
         mm = mm.CreateSubKey("*\shell\copypath")
         mm.SetValue("", "复制文件路径")
+        mm.Close()
         mm = Microsoft.Win32.Registry.ClassesRoot
         mm = mm.CreateSubKey("*\shell\copypath\command")
         mm.SetValue("", "mshta vbscript:clipboarddata.setdata(""text"",""%1"")(close)")
@@ -193,6 +201,7 @@ Public Class 右键菜单
         Dim mm As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot
         mm = mm.CreateSubKey("Directory\shell\copypath")
         mm.SetValue("", "复制文件夹路径")
+        mm.Close()
         mm = Microsoft.Win32.Registry.ClassesRoot
         mm = mm.CreateSubKey("Directory\shell\copypath\command")
         mm.SetValue("", "mshta vbscript:clipboarddata.setdata(""text"",""%1"")(close)")
@@ -206,6 +215,7 @@ Public Class 右键菜单
         nn = mm.OpenSubKey("copypath")
         If IsNothing(nn) Then
         Else
+            nn.Close()
             mm.DeleteSubKeyTree("copypath")
         End If
         mm.Close()
@@ -217,6 +227,7 @@ Public Class 右键菜单
         nn = mm.OpenSubKey("copypath")
         If IsNothing(nn) Then
         Else
+            nn.Close()
             mm.DeleteSubKeyTree("copypath")
         End If
         mm.Close()

@@ -73,11 +73,12 @@ Partial Public Class 右键菜单测试
 
     <Fact>
     Public Sub 在文件和文件夹上添加执行命令()
-        填写("添加记事本", "notepad.exe")
+        '带引号、含空格的程序路径不能被 start 当成窗口标题
+        填写("添加记事本", """C:\Program Files\记事本\notepad.exe""")
         Assert.Equal("添加成功", 点击("添加按钮", "复选框1", "复选框2"))
         For Each 位置 As String In {"*\shell\", "Directory\shell\"}
             Assert.Equal("添加记事本", 默认值(位置 & "添加记事本"))
-            Assert.Equal("cmd.exe /c start notepad.exe", 默认值(位置 & "添加记事本\command"))
+            Assert.Equal("cmd.exe /c start """" ""C:\Program Files\记事本\notepad.exe""", 默认值(位置 & "添加记事本\command"))
         Next
     End Sub
 

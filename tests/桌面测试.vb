@@ -6,7 +6,7 @@ Partial Public Class 右键菜单测试
         填写("桌面记事本", "notepad.exe")
         Assert.Equal("添加成功", 点击("添加按钮", "复选框3"))
         Assert.Equal("桌面记事本", 默认值("Directory\Background\shell\桌面记事本"))
-        Assert.Equal("cmd.exe /c start notepad.exe", 默认值("Directory\Background\shell\桌面记事本\command"))
+        Assert.Equal("cmd.exe /c start """" notepad.exe", 默认值("Directory\Background\shell\桌面记事本\command"))
         Assert.Equal("删除成功", 点击("删除按钮", "复选框3"))
         Assert.Null(Registry.ClassesRoot.OpenSubKey("Directory\Background\shell\桌面记事本"))
     End Sub
